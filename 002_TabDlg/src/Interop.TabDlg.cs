@@ -44,6 +44,96 @@ namespace TabDlg
 
 
     //
+    // The control's default interface; SSTabClass implements it and forwards each call to the control.
+    //
+
+    [ComImport()]
+    [Guid("0A2F66DC-8379-46B0-A082-75F01EEE3661")]
+    [InterfaceType(ComInterfaceType.InterfaceIsDual)]
+    [TypeLibType((short)4304)]
+    public interface ISSTabCtl
+    {
+
+        /// <exclude/>
+        [SpecialName, DispId(6)]
+        void let_Picture([In, MarshalAs(UnmanagedType.Interface), ComAliasName("stdole.IPictureDisp")] stdole.IPictureDisp ppPicture);
+
+        /// <exclude/>
+        [SpecialName, DispId(13)]
+        void let_MouseIcon([In, MarshalAs(UnmanagedType.Interface), ComAliasName("stdole.IPictureDisp")] stdole.IPictureDisp ppMouseIcon);
+
+        /// <exclude/>
+        [DispId(1552)]
+        void OLEDrag();
+
+        /// <exclude/>
+        [SpecialName, DispId(14)]
+        [return: MarshalAs(UnmanagedType.Interface, ArraySubType = UnmanagedType.Interface)]
+        [return: ComAliasName("stdole.IPictureDisp")]
+        stdole.IPictureDisp get_TabPicture([In] short Index);
+
+        /// <exclude/>
+        [SpecialName, DispId(14)]
+        void let_TabPicture([In] short Index, [In, MarshalAs(UnmanagedType.Interface, ArraySubType = UnmanagedType.Interface), ComAliasName("stdole.IPictureDisp")] stdole.IPictureDisp ppTabPicture);
+
+        /// <exclude/>
+        [SpecialName, DispId(14)]
+        void set_TabPicture([In] short Index, [In, MarshalAs(UnmanagedType.Interface, ArraySubType = UnmanagedType.Interface), ComAliasName("stdole.IPictureDisp")] stdole.IPictureDisp ppTabPicture);
+
+        /// <exclude/>
+        [SpecialName, DispId(16)]
+        bool get_TabEnabled([In] short sIndex);
+
+        /// <exclude/>
+        [SpecialName, DispId(16)]
+        void set_TabEnabled([In] short sIndex, [In] bool pbTabEnabled);
+
+        /// <exclude/>
+        [SpecialName, DispId(17)]
+        [return: MarshalAs(UnmanagedType.BStr)]
+        string get_TabCaption([In] short sIndex);
+
+        /// <exclude/>
+        [SpecialName, DispId(17)]
+        void set_TabCaption([In] short sIndex, [In, MarshalAs(UnmanagedType.BStr)] string pbstrTabCaption);
+
+        /// <exclude/>
+        [TypeLibFunc((short)0x40)]
+        [PreserveSig]
+        [DispId(-552)]
+        void AboutBox();
+    }
+
+    //
+    // The coclass interface: "new SSTab()" creates an SSTabClass.
+    //
+
+    [ComImport()]
+    [Guid("0A2F66DC-8379-46B0-A082-75F01EEE3661")]
+    [CoClass(typeof(SSTabClass))]
+    public interface SSTab : ISSTabCtl
+    {
+    }
+
+    //
+    // The control's source dispinterface, and its .NET event interface; the wrapper sinks no events.
+    //
+
+    [ComImport()]
+    [Guid("364FAF56-74B5-44E4-943A-263221F1865D")]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+    [TypeLibType((short)4112)]
+    public interface DSSTabCtlEvents
+    {
+    }
+
+    [ComVisible(false)]
+    [TypeLibType((short)16)]
+    public interface DSSTabCtlEvents_Event
+    {
+    }
+
+    //
     // Wrapper object for control SSTabClass; this is the object you instantiate.
     //
 
@@ -56,49 +146,60 @@ namespace TabDlg
     {
 
         /// <exclude/>
+        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         [SpecialName, DispId(6)]
         public virtual extern void let_Picture([In, MarshalAs(UnmanagedType.Interface), ComAliasName("stdole.IPictureDisp")] stdole.IPictureDisp ppPicture);
 
         /// <exclude/>
+        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         [SpecialName, DispId(13)]
         public virtual extern void let_MouseIcon([In, MarshalAs(UnmanagedType.Interface), ComAliasName("stdole.IPictureDisp")] stdole.IPictureDisp ppMouseIcon);
 
         /// <exclude/>
+        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         [DispId(1552)]
         public virtual extern void OLEDrag();
 
         /// <exclude/>
+        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         [SpecialName, DispId(14)]
         [return: MarshalAs(UnmanagedType.Interface, ArraySubType = UnmanagedType.Interface)]
         [return: ComAliasName("stdole.IPictureDisp")]
         public virtual extern stdole.IPictureDisp get_TabPicture([In] short Index);
 
         /// <exclude/>
+        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         [SpecialName, DispId(14)]
         public virtual extern void let_TabPicture([In] short Index, [In, MarshalAs(UnmanagedType.Interface, ArraySubType = UnmanagedType.Interface), ComAliasName("stdole.IPictureDisp")] stdole.IPictureDisp ppTabPicture);
 
         /// <exclude/>
+        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         [SpecialName, DispId(14)]
         public virtual extern void set_TabPicture([In] short Index, [In, MarshalAs(UnmanagedType.Interface, ArraySubType = UnmanagedType.Interface), ComAliasName("stdole.IPictureDisp")] stdole.IPictureDisp ppTabPicture);
 
         /// <exclude/>
+        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         [SpecialName, DispId(16)]
         public virtual extern bool get_TabEnabled([In] short sIndex);
 
         /// <exclude/>
+        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         [SpecialName, DispId(16)]
         public virtual extern void set_TabEnabled([In] short sIndex, [In] bool pbTabEnabled);
 
         /// <exclude/>
+        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         [SpecialName, DispId(17)]
         [return: MarshalAs(UnmanagedType.BStr)]
         public virtual extern string get_TabCaption([In] short sIndex);
 
         /// <exclude/>
+        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         [SpecialName, DispId(17)]
         public virtual extern void set_TabCaption([In] short sIndex, [In, MarshalAs(UnmanagedType.BStr)] string pbstrTabCaption);
 
         /// <exclude/>
+        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         [TypeLibFunc((short)0x40)]
         [PreserveSig]
         [DispId(-552)]
