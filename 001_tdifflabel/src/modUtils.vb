@@ -28,7 +28,8 @@ Module modUtils
     End Function
 
     Public Sub LaunchWebBrowser(ByVal url As String)
-        Process.Start(url)
+        ' Mono's shell execute never reaches xdg-open for a URL, so on Unix the URL goes to it directly.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & url & """") Else Process.Start(url)
     End Sub
 
 

@@ -5,9 +5,7 @@ Imports System.IO
 Public Class Application
     Public Function VOBs() As CCVOBs
         Dim list As New CCVOBs
-        Dim folders() As String = Directory.GetDirectories(DataFolder("vobs"))
-        Array.Sort(folders)
-        For Each folder As String In folders
+        For Each folder As String In Entries(DataFolder("vobs"), True)
             list.Add(New CCVOB(folder))
         Next
         Return list
@@ -15,7 +13,7 @@ Public Class Application
 
     Public Function Views() As CCViews
         Dim list As New CCViews
-        For Each folder As String In Directory.GetFiles(DataFolder("views"))
+        For Each folder As String In Entries(DataFolder("views"), False)
             list.Add(New CCView(folder))
         Next
         Return list

@@ -14,7 +14,7 @@ Public Class CCVOB
     ''' <summary>Every label type of the VOB; the program passes False, False.</summary>
     Public Function LabelTypes(ByVal option1 As Boolean, ByVal option2 As Boolean) As CCLabelTypes
         Dim labels As New CCLabelTypes
-        For Each file As String In Directory.GetFiles(Storage)
+        For Each file As String In Entries(Storage, False)
             labels.Add(New CCLabelType(file))
         Next
         Return labels

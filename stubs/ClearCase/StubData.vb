@@ -11,6 +11,13 @@ Public Module StubData
         Return Path.Combine(Environment.GetEnvironmentVariable("CLEARCASE_STUB_DATA"), part)
     End Function
 
+    ''' <summary>The sub-folders, or else the files, of a data folder, sorted.</summary>
+    Friend Function Entries(ByVal folder As String, ByVal folders As Boolean) As String()
+        Dim found() As String = IIf(folders, Directory.GetDirectories(folder), Directory.GetFiles(folder))
+        Array.Sort(found)
+        Return found
+    End Function
+
     Public Function MvfsFolder(ByVal ParamArray parts() As String) As String
         Dim key As RegistryKey = Registry.LocalMachine.OpenSubKey("SYSTEM\ControlSet001\Services\Mvfs\Parameters")
         Dim drive As String = "M"
