@@ -321,6 +321,8 @@ SKIP_:
         Dim label_1 As String : Dim label_2 As String
 
         Try
+            label_1 = Me.linkLabel1.Text
+            label_2 = Me.linkLabel2.Text
             Busy(TRUE_)
             FWorking.Start("Diffing labels " & label_1 & " and " & label_2 & " please wait...")
             System.Windows.Forms.Application.DoEvents()
@@ -347,8 +349,6 @@ SKIP_:
             app_path_ = AppPath()
             ' AppPath is concatenated directly, so it must already end with a path separator.
             cmd_path_ = """" & app_path_ & "cc_diff_label.exe" & """"
-            label_1 = Me.linkLabel1.Text
-            label_2 = Me.linkLabel2.Text
             '-s outputs html+csv file
             System.Windows.Forms.Application.DoEvents()
             ' The copies below expect the tool to have written files with exactly these names. For

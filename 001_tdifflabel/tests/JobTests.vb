@@ -242,7 +242,7 @@ Public Class JobTests
                                              Sub() busy = Form.TimerMain.Enabled & " " & Form.FWorking.Visible & " " & Form.FWorking.lblMain.Text)
         Assert.Single(shown)
         Assert.StartsWith("TDIFF_LABEL Error encountered...|TDIFF_LABEL:ERROR::", shown(0))
-        Assert.Equal("True True Diffing labels  and  please wait...", busy)
+        Assert.Equal("True True Diffing labels REL_1 and REL_2 please wait...", busy)
         Assert.False(Form.TimerMain.Enabled Or Form.FWorking.Visible)
         Assert.Equal(0, Form.progressBarMain.Value)
     End Sub
