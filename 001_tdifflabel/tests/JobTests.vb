@@ -13,6 +13,7 @@ Public Class JobTests
     Private ReadOnly Data As String = Path.Combine(Path.GetTempPath(), "tdifflabel_" & Guid.NewGuid().ToString("N"))
     Private ReadOnly User As String = GetUserName().ToLower()
     Private ReadOnly BrowserLog As String = Path.Combine(AppPath(), "browser.log")
+    Private ReadOnly SavedDrive As Object
     Private Form As frmMain
 
     Public Sub New()
@@ -25,7 +26,10 @@ Public Class JobTests
         WriteData("views\" & User & "_dev", "")
         WriteData("views\other_dev", "")
         Environment.SetEnvironmentVariable("CLEARCASE_STUB_DATA", Data)
-        Registry.LocalMachine.CreateSubKey(CC_MVFS_DRIVE_KEY).SetValue(CC_MVFS_DRIVE_KEY_VALUE, "Q")
+        Using drive As RegistryKey = Registry.LocalMachine.CreateSubKey(CC_MVFS_DRIVE_KEY)
+            SavedDrive = drive.GetValue(CC_MVFS_DRIVE_KEY_VALUE)
+            drive.SetValue(CC_MVFS_DRIVE_KEY_VALUE, "Q")
+        End Using
         ChDir(AppPath())
         If Directory.Exists("Q:") Then Directory.Delete("Q:", True)
         ' The browser: a script named xdg-open, which Mono runs to open a URL, that logs the URL.
@@ -42,6 +46,9 @@ Public Class JobTests
     Public Sub Dispose() Implements IDisposable.Dispose
         If Form IsNot Nothing Then Form.Dispose() : Form.FWorking.Dispose() : Form.FBusy.Dispose()
         Directory.Delete(Data, True)
+        Using drive As RegistryKey = Registry.LocalMachine.CreateSubKey(CC_MVFS_DRIVE_KEY)
+            If SavedDrive Is Nothing Then drive.DeleteValue(CC_MVFS_DRIVE_KEY_VALUE) Else drive.SetValue(CC_MVFS_DRIVE_KEY_VALUE, SavedDrive)
+        End Using
     End Sub
 
     Private Sub WriteData(ByVal name As String, ByVal text As String)

@@ -8,7 +8,7 @@ Imports Microsoft.Win32
 
 Public Module StubData
     Public Function DataFolder(ByVal part As String) As String
-        Return Path.Combine(Environment.GetEnvironmentVariable("CLEARCASE_STUB_DATA"), part)
+        Return Path.GetFullPath(Path.Combine(Environment.GetEnvironmentVariable("CLEARCASE_STUB_DATA"), part))
     End Function
 
     ''' <summary>The sub-folders, or else the files, of a data folder, sorted.</summary>
