@@ -17,7 +17,7 @@ Public Class JobTests
     Private Form As frmMain
 
     Public Sub New()
-        For Each label As String In New String() {"REL_1", "REL_2", "BACKSTOP", "CHECKEDOUT"}
+        For Each label As String In New String() {"BACKSTOP", "CHECKEDOUT"}
             WriteData("vobs\proj\" & label, "")
         Next
         WriteData("vobs\proj\REL_1", "\proj\a.c@@\main\1" & vbLf & "\proj\b.c@@\main\2" & vbLf & "\proj\c.c@@\main\1")
