@@ -26,7 +26,7 @@ Public Class frmMain
     Public CTool As New ClearCase.ClearTool
     Public FBusy As New frmBusy
     Public FWorking As New frmWorking
-    Public Declare Function GetInputState Lib "user32" () As Long
+    Public Declare Function GetInputState Lib "user32" () As Integer
 #End Region
 #Region " Functions & Methods used by this Form "
     ''' <summary>
@@ -155,10 +155,9 @@ Public Class frmMain
                     FWorking.SetMsg("Found view --> " & buffer)
                     If Not listTempViews.Items.Contains(buffer) Then
                         If cbMyViewsOnly.Checked = TRUE_ Then
-                            ' Only the view tag is lowercased, so a view matches only if
-                            ' GetUserName returns the name in lowercase. Any nonzero position
-                            ' counts as a match.
-                            If InStr(1, buffer.ToLower, user) Then
+                            ' The view tag and the user name are both lowercased, so case does
+                            ' not matter. Any nonzero position counts as a match.
+                            If InStr(1, buffer.ToLower, user.ToLower) Then
                                 listTempViews.Items.Add(buffer)
                             End If
                         Else
@@ -201,11 +200,11 @@ SKIP_:
         Me.linkLabel1.Text = txtLabelOne.Text
     End Sub
 
-    Private Sub txtLabelTwo_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLabelTwo.TextChanged
+    Private Sub txtLabelTwo_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLabelTwo.TextChanged, txtLabelOne.TextChanged
         Me.linkLabel2.Text = txtLabelTwo.Text
         ' InStr returns 0 when "<" is absent, which compares equal to False. The diff panel is
         ' enabled only when neither label text contains "<", that is, when both labels have been
-        ' chosen.
+        ' chosen. It runs for a change of either label, so they can be chosen in any order.
         If InStr(1, txtLabelOne.Text, "<", vbBinaryCompare) = False And _
            InStr(1, txtLabelTwo.Text, "<", vbBinaryCompare) = False Then
             Panel2.Enabled = True
@@ -383,6 +382,7 @@ SKIP_:
             MsgBox("TDIFF_LABEL:ERROR::" & Err.GetException.Message & "LOC::" & "5" & vbCrLf, MsgBoxStyle.Critical, "TDIFF_LABEL Error encountered...")
             FWorking.Quit()
             Busy(False)
+            Me.WindowState = WIN_NORMAL
         End Try
     End Sub
 

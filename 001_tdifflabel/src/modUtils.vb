@@ -5,17 +5,15 @@ Imports Microsoft.Win32
 Imports System.Diagnostics
 
 Module modUtils
-    Public Declare Function GetProcessVersion Lib "kernel32" (ByVal ProccessID As Long) As Long
-    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Long, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
-    Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Long)
+    Public Declare Function GetProcessVersion Lib "kernel32" (ByVal ProccessID As Integer) As Integer
+    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As IntPtr
+    Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
 
     Public Const SW_MAXIMIZE As Integer = 3
     Public Const CC_MVFS_DRIVE_KEY As String = "SYSTEM\\ControlSet001\\Services\\Mvfs\\Parameters"
     Public Const CC_MVFS_DRIVE_KEY_VALUE As String = "drive"
 
     Public Function GetRegistryValue(ByVal rKey As String, ByVal rSubKey As String, ByVal defaultValue As String) As String
-        rKey = CC_MVFS_DRIVE_KEY
-        rSubKey = CC_MVFS_DRIVE_KEY_VALUE
         Dim rootKey As RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(rKey, False)
         Dim tempString As String
         ' Returns Nothing when the key is missing. defaultValue applies only when the key exists
@@ -104,14 +102,18 @@ Module modUtils
 
         myProcess = Process.Start(myProcessStartInfo)
         Dim myStreamReader As System.IO.StreamReader = myProcess.StandardOutput
+        ' The output is read while the process runs, so a full pipe never blocks it.
+        Dim output As Threading.Tasks.Task(Of String) = myStreamReader.ReadToEndAsync()
 
         ' wait 2 seconds to exit.
         myProcess.WaitForExit(2000)
 
-        ' Output is read only if the process ended within the 2000 ms wait.
+        ' Output is kept only if the process ended within the 2000 ms wait.
         If (myProcess.HasExited) Then
-            Dim version As String = myStreamReader.ReadToEnd()
+            Dim version As String = output.Result
+            myStreamReader.Dispose()
         End If
+        myProcess.Dispose()
     End Sub
 
     Public Sub MyExecOpen(ByVal param As String)
@@ -133,14 +135,15 @@ Module modUtils
 
     Public Sub ListBoxRemoveMultipleSelectedItems(ByRef theList As Object)
         On Error Resume Next
-        Dim val As String
+        Dim val As Object
         Dim removeList
         If (TypeOf theList Is ListBox) Then
             removeList = New ListBox()
         ElseIf (TypeOf theList Is ComboBox) Then
             removeList = New ComboBox()
         ElseIf (TypeOf theList Is ListView) Then
-            removeList = New ListView()
+            ' A ListViewItem can be in one ListView only, so a ListBox holds the copies.
+            removeList = New ListBox()
         Else
             removeList = New ListBox()
         End If

@@ -91,6 +91,14 @@ Public Class JobTests
         Return seen
     End Function
 
+    Private Shared Sub Pump(ByVal milliseconds As Integer)
+        Dim until As Date = Now.AddMilliseconds(milliseconds)
+        Do While Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
+
     Private Shared Sub Fire(ByVal target As Control, ByVal handler As String, ByVal e As EventArgs)
         target.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {e})
     End Sub
@@ -121,6 +129,7 @@ Public Class JobTests
         Assert.Equal("DIFF", Form.comboAction.Text)
         Assert.Contains("M", Form.comboMvfsDrive.Items.Cast(Of String))
         Assert.Equal("Q", Form.comboMvfsDrive.Text)
+        Assert.Equal("none", GetRegistryValue(CC_MVFS_DRIVE_KEY, "other", "none"))
     End Sub
 
     <Fact>
@@ -219,6 +228,10 @@ Public Class JobTests
         Assert.True(Form.Panel2.Enabled)
         Form.txtLabelTwo.Text = "<none>"
         Assert.False(Form.Panel2.Enabled)
+        Form.txtLabelOne.Text = "<none>"
+        Form.listLabels2.SelectedItem = "REL_2"
+        Form.listLabels1.SelectedItem = "REL_1"
+        Assert.True(Form.Panel2.Enabled, "the second label chosen first")
     End Sub
 
     <Fact>
@@ -298,6 +311,25 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub Utils_RemovesTheSelectedItemsOfAListView()
+        Dim list As New ListView()
+        list.CreateControl()
+        list.Items.AddRange(New ListViewItem() {New ListViewItem("a"), New ListViewItem("b"), New ListViewItem("c")})
+        list.Items(0).Selected = True : list.Items(2).Selected = True
+        ListBoxRemoveMultipleSelectedItems(list)
+        Assert.Equal(New String() {"b"}, list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub Utils_RunAppOrBatchLetsABatchWithMuchOutputFinish()
+        Dim batch As String = Path.Combine(Data, "batch")
+        IO.File.WriteAllText(batch, "#!/bin/sh" & vbLf & "head -c 1000000 /dev/zero" & vbLf & "touch '" & batch & ".done'" & vbLf)
+        Shell("chmod +x " & batch, AppWinStyle.Hide, True)
+        RunAppOrBatch(batch)
+        Assert.True(File.Exists(batch & ".done"), "the batch ran to its end")
+    End Sub
+
+    <Fact>
     Public Sub Job11_BusyWindowShowsRunsAndHides()
         Dim busy As New frmBusy
         busy.Start("Working on it")
@@ -308,12 +340,19 @@ Public Class JobTests
         busy.butCancel.PerformClick()
         Assert.False(busy.Visible Or busy.BusyTimer.Enabled)
         Assert.Equal("Cancelling...please wait|0", busy.lblMain.Text & "|" & busy.ProgressBar.Value)
-        busy.TStart("Threaded")
-        Threading.Thread.Sleep(300)
-        Assert.True(busy.Visible)
-        Assert.True(busy.ProgressBar.Value > 1, "the worker thread runs the bar")
-        busy.TQuit()
-        Assert.False(busy.Visible)
+        Dim threads As New List(Of Integer)
+        AddHandler busy.lblMain.TextChanged, Sub() threads.Add(Threading.Thread.CurrentThread.ManagedThreadId)
+        For Each round As String In New String() {"Threaded", "Again"}
+            busy.TStart(round)
+            Pump(300)
+            Assert.True(busy.Visible)
+            Assert.True(busy.ProgressBar.Value > 1, "the worker thread runs the bar")
+            busy.TQuit()
+            Pump(100)
+            Assert.False(busy.Visible)
+            Assert.True(busy.ProgressBar.Value <= 1, "the worker pauses while the form is hidden")
+        Next
+        Assert.Equal(Threading.Thread.CurrentThread.ManagedThreadId, threads.Distinct().Single())
         busy.Start("Again")
         busy.Quit()
         Assert.False(busy.Visible Or busy.BusyTimer.Enabled)
