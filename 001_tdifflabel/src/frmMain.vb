@@ -35,9 +35,8 @@ Public Class frmMain
     ''' after an error.
     ''' </summary>
     Public Sub Busy(ByVal start As Boolean)
-        Dim TRUE_ As Boolean = True
         Try
-            If start = TRUE_ Then
+            If start Then
                 progressBarMain.Value = 1 : progressBarMain.Increment(1)
                 TimerMain.Start()
             Else
@@ -60,8 +59,7 @@ Public Class frmMain
     ''' the new message is added, so it stays near that size.
     ''' </summary>
     Private Sub SysMsg(ByVal msg As String, ByVal clear As Boolean)
-        Dim TRUE_ As Boolean = True
-        If clear = TRUE_ Then txtMsg.Text = ""
+        If clear Then txtMsg.Text = ""
         Dim buffer As String = txtMsg.Text
         If buffer.Length >= 10000 Then
             txtMsg.Text = ""
@@ -131,11 +129,9 @@ Public Class frmMain
         Me.comboMvfsDrive.Items.Add("Z")
         ' Text is set directly rather than through SelectedIndex, so a registry letter outside the
         ' list is still shown and used.
-        Me.comboMvfsDrive.Text = GetRegistryValue("SYSTEM\\ControlSet001\\Services\\Mvfs\\Parameters", _
-        "drive", "M")
+        Me.comboMvfsDrive.Text = GetRegistryValue(CC_MVFS_DRIVE_KEY, CC_MVFS_DRIVE_KEY_VALUE, "M")
     End Sub
     Private Sub butListAllViews_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butListAllViews.Click
-        Dim TRUE_ As Boolean = True
         Try
             Dim user As String = GetUserName()
             ' The view list is built once and then only shown again. Toggling cbMyViewsOnly clears
@@ -154,7 +150,7 @@ Public Class frmMain
                     buffer = .TagName
                     FWorking.SetMsg("Found view --> " & buffer)
                     If Not listTempViews.Items.Contains(buffer) Then
-                        If cbMyViewsOnly.Checked = TRUE_ Then
+                        If cbMyViewsOnly.Checked Then
                             ' The view tag and the user name are both lowercased, so case does
                             ' not matter. Any nonzero position counts as a match.
                             If InStr(1, buffer.ToLower, user.ToLower) Then
@@ -314,18 +310,15 @@ SKIP_:
     End Sub
 
     Private Sub butPerformDiff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butPerformDiff.Click
-        Const TRUE_ As Boolean = True
-        Const WIN_MIN As Short = FormWindowState.Minimized
-        Const WIN_NORMAL As Short = FormWindowState.Normal
         Dim label_1 As String : Dim label_2 As String
 
         Try
             label_1 = Me.linkLabel1.Text
             label_2 = Me.linkLabel2.Text
-            Busy(TRUE_)
+            Busy(True)
             FWorking.Start("Diffing labels " & label_1 & " and " & label_2 & " please wait...")
             System.Windows.Forms.Application.DoEvents()
-            Me.WindowState = WIN_MIN
+            Me.WindowState = FormWindowState.Minimized
             Dim view As CCView
             Dim cmd_line As String
             Dim cmd_path_ As String
@@ -342,7 +335,7 @@ SKIP_:
             view = CCApp.View(Me.txtSelectedView.Text)
             ' The drive path built below exists only for an active view, so an inactive view is
             ' started first.
-            If Not view.IsActive = TRUE_ Then
+            If Not view.IsActive Then
                 CTool.CmdExec("startview " & Me.txtSelectedView.Text)
             End If
             app_path_ = AppPath()
@@ -368,7 +361,7 @@ SKIP_:
             ' The tool runs with the view directory as its current directory, and the copies below
             ' read the reports from that same directory.
             ChDir(_mvfs_ext_path_)
-            RunIt(cmd_line, AppWinStyle.Hide, TRUE_)
+            RunIt(cmd_line, AppWinStyle.Hide, True)
             ' Steps back out of the view directory before the copies.
             ChDir(app_path_)
             FileCopy(src_, dest_)
@@ -377,12 +370,12 @@ SKIP_:
             Busy(False)
             MessageBox.Show("Finished.  Saved result to file: " & vbCrLf & dest_ & vbCrLf & "and Html file: " & vbCrLf & sDest_, "Finished diff", MessageBoxButtons.OK, MessageBoxIcon.Information)
             LaunchWebBrowser("file://" & sDest_)
-            Me.WindowState = WIN_NORMAL
+            Me.WindowState = FormWindowState.Normal
         Catch
             MsgBox("TDIFF_LABEL:ERROR::" & Err.GetException.Message & "LOC::" & "5" & vbCrLf, MsgBoxStyle.Critical, "TDIFF_LABEL Error encountered...")
             FWorking.Quit()
             Busy(False)
-            Me.WindowState = WIN_NORMAL
+            Me.WindowState = FormWindowState.Normal
         End Try
     End Sub
 
@@ -437,13 +430,13 @@ SKIP_:
             Const LBTYPE_HEADER As String = "lbtype:"
             Const PREFIX_ As String = "desc -l "
             Const _AT_ As String = "@"
-            Dim cmd As String : Dim detailz As String
+            Dim cmd As String : Dim details As String
             Dim label_ As String = Me.linkLabel1.Text
             Dim vob As String = CType(listVob.SelectedItem, String)
             ' For label REL_1 in VOB \proj this sends desc -l lbtype:REL_1@\proj to cleartool.
             cmd = PREFIX_ & LBTYPE_HEADER & label_ & _AT_ & vob
-            detailz = CTool.CmdExec(cmd)
-            MessageBox.Show("DETAIL: " & vbCrLf & detailz, "Detail of label: " & label_, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            details = CTool.CmdExec(cmd)
+            MessageBox.Show("DETAIL: " & vbCrLf & details, "Detail of label: " & label_, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch
             MsgBox("TDIFF_LABEL:ERROR::" & Err.GetException.Message & "LOC::" & "6" & vbCrLf, MsgBoxStyle.Critical, "TDIFF_LABEL Error encountered...")
         End Try
@@ -453,13 +446,13 @@ SKIP_:
             Const LBTYPE_HEADER As String = "lbtype:"
             Const PREFIX_ As String = "desc -l "
             Const _AT_ As String = "@"
-            Dim cmd As String : Dim detailz As String
+            Dim cmd As String : Dim details As String
             Dim label_ As String = Me.linkLabel2.Text
             Dim vob As String = CType(listVob.SelectedItem, String)
             ' Same command as for the first label, built from the second label.
             cmd = PREFIX_ & LBTYPE_HEADER & label_ & _AT_ & vob
-            detailz = CTool.CmdExec(cmd)
-            MessageBox.Show("DETAIL: " & vbCrLf & detailz, "Detail of label: " & label_, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            details = CTool.CmdExec(cmd)
+            MessageBox.Show("DETAIL: " & vbCrLf & details, "Detail of label: " & label_, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch
             MsgBox("TDIFF_LABEL:ERROR::" & Err.GetException.Message & "LOC::" & "7" & vbCrLf, MsgBoxStyle.Critical, "TDIFF_LABEL Error encountered...")
         End Try
@@ -468,12 +461,12 @@ SKIP_:
     Private Sub linkVob_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkVob.LinkClicked
         Try
             Const PREFIX_ As String = "desc -l vob:"
-            Dim cmd As String : Dim detailz As String
+            Dim cmd As String : Dim details As String
             Dim vob As String = linkVob.Text
             ' For VOB \proj this sends desc -l vob:\proj.
             cmd = PREFIX_ & vob
-            detailz = CTool.CmdExec(cmd)
-            MessageBox.Show("DETAIL: " & vbCrLf & detailz, "Detail of vob: " & vob, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            details = CTool.CmdExec(cmd)
+            MessageBox.Show("DETAIL: " & vbCrLf & details, "Detail of vob: " & vob, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch
             MsgBox("TDIFF_LABEL:ERROR::" & Err.GetException.Message & "LOC::" & "8" & vbCrLf, MsgBoxStyle.Critical, "TDIFF_LABEL Error encountered...")
         End Try
@@ -481,12 +474,12 @@ SKIP_:
     Private Sub linkView_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkView.LinkClicked
         Try
             Const PREFIX_ As String = "lsview -l -full -properties "
-            Dim cmd As String : Dim detailz As String
+            Dim cmd As String : Dim details As String
             Dim view As String = linkView.Text
             ' The view tag is passed unquoted, so the command only works for tags without spaces.
             cmd = PREFIX_ & view
-            detailz = CTool.CmdExec(cmd)
-            MessageBox.Show("DETAIL: " & vbCrLf & detailz, "Detail of view: " & view, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            details = CTool.CmdExec(cmd)
+            MessageBox.Show("DETAIL: " & vbCrLf & details, "Detail of view: " & view, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch
             MsgBox("TDIFF_LABEL:ERROR::" & Err.GetException.Message & "LOC::" & "9" & vbCrLf, MsgBoxStyle.Critical, "TDIFF_LABEL Error encountered...")
         End Try
