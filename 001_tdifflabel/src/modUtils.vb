@@ -5,7 +5,7 @@ Imports Microsoft.Win32
 Imports System.Diagnostics
 
 Module modUtils
-    Public Declare Function GetProcessVersion Lib "kernel32" (ByVal ProccessID As Integer) As Integer
+    Public Declare Function GetProcessVersion Lib "kernel32" (ByVal ProcessID As Integer) As Integer
     Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As IntPtr
     Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
 
@@ -45,7 +45,7 @@ Module modUtils
         On Error Resume Next
         Dim temp As String = str
         Dim length As Integer = Len(token)
-        Dim pos As String = InStr(temp, token, CompareMethod.Binary)
+        Dim pos As Integer = InStr(temp, token, CompareMethod.Binary)
         If (pos) Then
             str = Left(temp, pos - 1)
             KeyValue = Mid(temp, pos + length)
@@ -117,19 +117,18 @@ Module modUtils
     End Sub
 
     Public Sub MyExecOpen(ByVal param As String)
-        Dim hwnd As Long = 0
+        Dim hwnd As IntPtr = IntPtr.Zero
         Dim lpOperation As String = "open"
         Dim lpParameters As String = Nothing
         Dim lpDirectory As String = Nothing
-        ' 3 is SW_MAXIMIZE, so the opened window starts maximized.
-        ShellExecute(hwnd, lpOperation, param, lpParameters, lpDirectory, 3)
+        ShellExecute(hwnd, lpOperation, param, lpParameters, lpDirectory, SW_MAXIMIZE)
     End Sub
 
     Public Sub MyExec(ByVal command As String, ByVal param As String)
-        Dim hwnd As Long = 0
+        Dim hwnd As IntPtr = IntPtr.Zero
         Dim lpParameters As String = Nothing
         Dim lpDirectory As String = Nothing
-        ShellExecute(hwnd, command, param, lpParameters, lpDirectory, 3)
+        ShellExecute(hwnd, command, param, lpParameters, lpDirectory, SW_MAXIMIZE)
     End Sub
 
 
