@@ -50,7 +50,7 @@ namespace TabDlg
     [ComImport()]
     [Guid("0A2F66DC-8379-46B0-A082-75F01EEE3661")]
     [InterfaceType(ComInterfaceType.InterfaceIsDual)]
-    [TypeLibType((short)4304)]
+    [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]
     public interface ISSTabCtl
     {
 
@@ -98,7 +98,7 @@ namespace TabDlg
         void set_TabCaption([In] short sIndex, [In, MarshalAs(UnmanagedType.BStr)] string pbstrTabCaption);
 
         /// <exclude/>
-        [TypeLibFunc((short)0x40)]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [PreserveSig]
         [DispId(-552)]
         void AboutBox();
@@ -122,13 +122,13 @@ namespace TabDlg
     [ComImport()]
     [Guid("364FAF56-74B5-44E4-943A-263221F1865D")]
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
-    [TypeLibType((short)4112)]
+    [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable)]
     public interface DSSTabCtlEvents
     {
     }
 
     [ComVisible(false)]
-    [TypeLibType((short)16)]
+    [TypeLibType(TypeLibTypeFlags.FHidden)]
     public interface DSSTabCtlEvents_Event
     {
     }
@@ -141,7 +141,7 @@ namespace TabDlg
     [ClassInterface(ClassInterfaceType.None)]
     [ComSourceInterfaces(typeof(DSSTabCtlEvents))]
     [Guid("BDC217C5-ED16-11CD-956C-0000C04E4C0A")]
-    [TypeLibType((short)38)]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FLicensed | TypeLibTypeFlags.FControl)]
     public class SSTabClass : ISSTabCtl, SSTab, DSSTabCtlEvents_Event
     {
 
@@ -200,7 +200,7 @@ namespace TabDlg
 
         /// <exclude/>
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
-        [TypeLibFunc((short)0x40)]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [PreserveSig]
         [DispId(-552)]
         public virtual extern void AboutBox();
